@@ -14,7 +14,7 @@ Public Class frmMain
         StatusLables(3) = lbl4Lev
         StatusLables(4) = lbl5Lev
 
-        ServerConnectionStr = "Data Source=203.0.113.10,50003;Initial Catalog=OfficeFiles;User Id=setup_user;Password=<password>;"
+        ServerConnectionStr = ConfigurationManager.ConnectionStrings("OfficeFiles").ConnectionString
     End Sub
 
     Private Sub btnNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNext.Click
