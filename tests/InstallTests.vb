@@ -67,6 +67,7 @@ Public Class InstallTests
                 Assert.Contains("TargetPath=" & wizard.txtAddress.Text & "\" & name & ".exe", File.ReadAllLines(Path.Combine(Folder, "Desktop", name & ".lnk")))
             Next
             Assert.Equal("TitrB", New FontFamily("TitrB").Name)
+            Assert.Equal(100, wizard.prgSetup.Value)
 
             Assert.Equal(4, wizard.tbcSetup.SelectedIndex)
             Assert.True(wizard.btnFinish.Visible)
