@@ -19,10 +19,10 @@ Public Class frmMain
 
     Private Sub btnNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNext.Click
         If CurrentTab = 1 AndAlso chkAccept.Checked = False Then
-            MsgBox("لطفا موافقت خود را با شرایط استفاده از سرویس های ابری سورن اعلام کنید", MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, "نصب نسخه ویندوز نرم افزارهای ابری سورن")
+            MsgBox("لطفا موافقت خود را با شرایط استفاده از سرویس های ابری سورن اعلام کنید", MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.Critical, "نصب نسخه ویندوز نرم افزارهای ابری سورن")
             Exit Sub
         ElseIf CurrentTab = 2 AndAlso txtAddress.Text = "" Then
-            MsgBox("لطفا مسیر نصب را مشخص نمائید", MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, "نصب نسخه ویندوز نرم افزارهای ابری سورن")
+            MsgBox("لطفا مسیر نصب را مشخص نمائید", MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.Critical, "نصب نسخه ویندوز نرم افزارهای ابری سورن")
             Exit Sub
         End If
 
@@ -38,7 +38,7 @@ Public Class frmMain
                 btnSelectPath.Focus()
         End Select
 
-        btnNext.Enabled = (CurrentTab < 4)
+        btnNext.Enabled = (CurrentTab < 3)
         btnPreviuos.Enabled = (CurrentTab > 0)
     End Sub
 
@@ -55,7 +55,7 @@ Public Class frmMain
                 btnSelectPath.Focus()
         End Select
 
-        btnNext.Enabled = (CurrentTab < 4)
+        btnNext.Enabled = (CurrentTab < 3)
         btnPreviuos.Enabled = (CurrentTab > 0)
     End Sub
 
@@ -102,9 +102,16 @@ Public Class frmMain
         Me.Cursor = Cursors.WaitCursor
 
         'Create Folder
-        If System.IO.Directory.Exists(txtAddress.Text) = False Then
-            System.IO.Directory.CreateDirectory(txtAddress.Text)
-        End If
+        Try
+            If System.IO.Directory.Exists(txtAddress.Text) = False Then
+                System.IO.Directory.CreateDirectory(txtAddress.Text)
+            End If
+        Catch ex As Exception
+            MsgBox("خطا در ایجاد فایل جدید؛ نصب انجام نشد", MsgBoxStyle.MsgBoxRight Or MsgBoxStyle.Critical, "نصب سرویس های ابری سورن")
+            SetupSoftware = False
+            Me.Cursor = Cursors.Default
+            Exit Function
+        End Try
 
         'Create File Setup
         Dim myReader As SqlDataReader = Nothing
@@ -116,7 +123,11 @@ Public Class frmMain
 
         lblSetupProgress.Text = "در حال اتصال به پایگاه داده ..."
         lblSetupProgress.Refresh()
-        OpenConnection(myCommand, ServerConnectionStr)
+        If OpenConnection(myCommand, ServerConnectionStr) Is Nothing Then
+            SetupSoftware = False
+            Me.Cursor = Cursors.Default
+            Exit Function
+        End If
         prgSetup.Value = 10
 
 
@@ -134,7 +145,7 @@ Public Class frmMain
                     lblProgressDetail.Text = strTheFileName
                     lblProgressDetail.Refresh()
                     imgBuffer = myReader.Item("TheFile")
-                    prgSetup.Value += 2
+                    prgSetup.Value = Math.Min(prgSetup.Value + 2, 80)
 
                     If ms IsNot Nothing Then
                         ms.Close()
@@ -143,12 +154,13 @@ Public Class frmMain
                     ms = New MemoryStream(imgBuffer)
 
                     myFs = New FileStream(ResolveInstallPath(txtAddress.Text, strTheFileName), FileMode.Create, FileAccess.Write)
-                    prgSetup.Value += 2
-                    ms.WriteTo(myFs)
-                    myFs.Close()
+                    Using myFs
+                        prgSetup.Value = Math.Min(prgSetup.Value + 2, 80)
+                        ms.WriteTo(myFs)
+                    End Using
                 End If
 
-                prgSetup.Value += 2
+                prgSetup.Value = Math.Min(prgSetup.Value + 2, 80)
             End While
             lblProgressDetail.Text = ""
             SetupSoftware = True

@@ -77,6 +77,17 @@ Public Class InstallTests
     End Sub
 
     <Fact>
+    Public Sub InstallOfMoreFilesThanTheProgressBarCountsFinishes()
+        StartServer(Enumerable.Range(1, 20).Select(Function(i) New Object() {"Part" & i & ".dll", New Byte() {CByte(i)}, 1}).ToArray())
+        Using wizard As frmMain = ShowWizard()
+            GoToInstallPage(wizard, Folder)
+            Assert.Empty(ClickOn(wizard.btnSetup))
+            Assert.Equal(20, Directory.GetFiles(Path.Combine(Folder, "BratenorCloudServices")).Length)
+            Assert.Equal(4, wizard.tbcSetup.SelectedIndex)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub InstallRefusesAFileNameThatLeadsOutOfTheFolder()
         StartServer({"..\Outside.exe", New Byte() {1}, 1})
         Using wizard As frmMain = ShowWizard()
@@ -88,10 +99,16 @@ Public Class InstallTests
     End Sub
 
     <Fact>
-    Public Sub InstallWithoutTheServerShowsItsMessagesAndGivesTheButtonsBack()
+    Public Sub InstallIntoAFolderThatCannotBeMadeOrWithoutTheServerShowsItsMessageAndGivesTheButtonsBack()
         Using wizard As frmMain = ShowWizard()
-            GoToInstallPage(wizard, Folder)
-            Assert.Equal({" ارتباط با پایگاه داده در دسترس نیست", "خطا در ایجاد فایل جدید؛ نصب انجام نشد"}, ClickOn(wizard.btnSetup))
+            GoToInstallPage(wizard, "/proc")
+            Assert.Equal({"خطا در ایجاد فایل جدید؛ نصب انجام نشد"}, ClickOn(wizard.btnSetup))
+            Assert.Equal(Cursors.Default, wizard.Cursor)
+            ClickOn(wizard.btnPreviuos)
+            wizard.dlgFolderBrowsing.SelectedPath = Folder
+            ClickOn(wizard.btnSelectPath, AddressOf ChooseFolder)
+            ClickOn(wizard.btnNext)
+            Assert.Equal({" ارتباط با پایگاه داده در دسترس نیست"}, ClickOn(wizard.btnSetup))
             Assert.Equal(3, wizard.tbcSetup.SelectedIndex)
             Assert.True(wizard.btnPreviuos.Visible AndAlso wizard.btnNext.Visible AndAlso wizard.btnSetup.Visible)
         End Using

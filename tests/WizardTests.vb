@@ -61,6 +61,7 @@ Public Class WizardTests
             Assert.Equal(Path.GetTempPath().TrimEnd("/"c) & "\BratenorCloudServices", wizard.txtAddress.Text)
             ClickOn(wizard.btnNext)
             Assert.Equal(3, wizard.tbcSetup.SelectedIndex)
+            Assert.False(wizard.btnNext.Enabled)
         End Using
     End Sub
 End Class
