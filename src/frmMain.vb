@@ -192,7 +192,7 @@ Public Class frmMain
         lblProgressDetail.Text = "TitrB.ttf"
         lblProgressDetail.Refresh()
         AddFontResource(My.Application.Info.DirectoryPath & "\" & "TitrB.ttf")
-        InstallFont((My.Application.Info.DirectoryPath & "\" & "TitrB.ttf"))
+        InstallFont(My.Application.Info.DirectoryPath & "\" & "TitrB.ttf")
         prgSetup.Value = 100
         lblProgressDetail.Text = ""
 
@@ -268,7 +268,6 @@ Public Class frmMain
     Private Function OpenConnection(ByRef Command As SqlCommand, ConnStr As String) As SqlConnection
         Dim MyConnection As New SqlConnection
 
-        If ConnStr = "0" Then ConnStr = ConnStr
         Try
             MyConnection.ConnectionString = ConnStr
             MyConnection.Open()
