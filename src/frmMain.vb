@@ -213,15 +213,12 @@ Public Class frmMain
     End Function
 
     Private Sub create_shortcut()
-        Dim WshShell As Object
-        WshShell = CreateObject("WScript.Shell")
-
         'create new instance of Shell js
         Dim objShell As Object, objShortcut As Object, StrDesktop As Object
         objShell = CreateObject("WScript.Shell")
 
         'next we need to know the path to the Desktop Folder of the current user, so we need call function SpecialFolders
-        StrDesktop = WshShell.SpecialFolders("Desktop")
+        StrDesktop = objShell.SpecialFolders("Desktop")
 
         'Now we can create the shortcut with the given path
         lblProgressDetail.Text = "BratenorOffice"
