@@ -118,7 +118,7 @@ Public Class frmMain
         lblSetupProgress.Text = "در حال انجام تنظیمات اولیه ..."
         lblSetupProgress.Refresh()
         Dim ms As New MemoryStream
-        Dim imgBuffer As Byte()
+        Dim fileBuffer As Byte()
         Dim myCommand As New SqlCommand
 
         lblSetupProgress.Text = "در حال اتصال به پایگاه داده ..."
@@ -144,14 +144,14 @@ Public Class frmMain
                     strTheFileName = myReader.Item("TheFileName")
                     lblProgressDetail.Text = strTheFileName
                     lblProgressDetail.Refresh()
-                    imgBuffer = myReader.Item("TheFile")
+                    fileBuffer = myReader.Item("TheFile")
                     prgSetup.Value = Math.Min(prgSetup.Value + 2, 80)
 
                     If ms IsNot Nothing Then
                         ms.Close()
                         ms.Dispose()
                     End If
-                    ms = New MemoryStream(imgBuffer)
+                    ms = New MemoryStream(fileBuffer)
 
                     myFs = New FileStream(ResolveInstallPath(txtAddress.Text, strTheFileName), FileMode.Create, FileAccess.Write)
                     Using myFs
